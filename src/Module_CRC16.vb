@@ -18,7 +18,7 @@ Module Module_CRC16
         Dim str As String = ""
         Dim strbuf As String = ""
         If (Form1.txtboxCRCxxPoly.Text = "") Then
-            Form1.txtboxCRCxxPoly.Text = "1024"
+            Form1.txtboxCRCxxPoly.Text = "1021"
         End If
         ' Padding on the left and keeping the right four digits turns "21" into "0021" and cuts
         ' "12345" to "2345", so the value always fits 16 bits.
