@@ -934,11 +934,11 @@ Public Class Form1
 		'
 		'Determine file name, ignore the path
 		Counter = Len(Form1_sFN_Read)
-		' Scan back to the last backslash. For "C:\fw\app.s19" Counter ends at 6, giving work dir
-		' "C:\fw" and file name Mid(..., 7, 7) = "app.s19". With no backslash Counter would be 0
-		' and Left(..., -1) throws.
+		' Scan back to the last path separator ("\" on Windows, "/" under Mono on Linux). For
+		' "C:\fw\app.s19" Counter ends at 6, giving work dir "C:\fw" and file name
+		' Mid(..., 7, 7) = "app.s19". With no separator Counter would be 0 and Left(..., -1) throws.
 		While Counter >= 1
-			If Mid(Form1_sFN_Read, Counter, 1) = "\" Then
+			If Mid(Form1_sFN_Read, Counter, 1) = System.IO.Path.DirectorySeparatorChar Then
 				Exit While
 			End If
 			Counter = Counter - 1
