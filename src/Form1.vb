@@ -655,6 +655,11 @@ Public Class Form1
 		richtextboxCRCxxTable.Clear()
 	End Sub
 
+	Private Sub btnCopyDisplay_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCopyDisplay.Click
+		richtextboxCRCxxTable.SelectAll()
+		richtextboxCRCxxTable.Copy()
+	End Sub
+
 	''' <summary>
 	''' Every call appends one line ending in CRLF; nothing is cleared here.
 	''' </summary>
