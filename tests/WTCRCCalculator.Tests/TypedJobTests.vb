@@ -1,0 +1,125 @@
+''' <summary>The jobs a user does in the window without a file: J1 to J6 and J10 to J14.</summary>
+Public Class TypedJobTests
+
+	<Fact>
+	Public Sub J1_StartShowsGreetingAndExpiryNotice()
+		Dim f = StartForm1()
+		Assert.Contains("Thank you for using", f.richtextboxCRCxxTable.Text)
+		Assert.Contains("This Program has expired", f.richtextboxCRCxxTable.Text)
+	End Sub
+
+	<Fact>
+	Public Sub J2_WidthChoiceRelabelsAndResetsToPresetZero()
+		Dim f = StartForm1()
+		f.txtboxCRCxxResult.Text = "1234"
+		f.optCRC16.Checked = True
+		Assert.Equal("CRC-CCITT", f.btnSetCRCType0.Text)
+		Assert.Equal(f.lblDummyTextForCRC16.Text, f.groupCommonCRCOption.Text)
+		Assert.Equal("CRC16 Hash:", f.lblCRCResultType.Text)
+		Assert.Contains("CRC-16", f.btnGenCRC32Table.Text)
+		Assert.Equal({"1021", "FFFF", "0000", ""}, {f.txtboxCRCxxPoly.Text, f.txtboxInitValue.Text, f.txtboxFinalCRCxxXor.Text, f.txtboxCRCxxResult.Text})
+		f.optCRC32.Checked = True
+		Assert.False(f.btnSetCRCType9.Visible)
+		Assert.Contains("CRC-32", f.btnGenCRC32Table.Text)
+		Assert.True(f.chkboxReverseDataIn.Checked)
+	End Sub
+
+	<Fact>
+	Public Sub J3_PresetFillsAllParameters()
+		Dim f = StartForm1()
+		f.optCRC8.Checked = True
+		f.btnSetCRCType2.PerformClick()     'DARC
+		Assert.Equal({"39", "00", "00"}, {f.txtboxCRCxxPoly.Text, f.txtboxInitValue.Text, f.txtboxFinalCRCxxXor.Text})
+		Assert.True(f.chkboxReverseDataIn.Checked And f.chkboxRevCRCResultB4Xor.Checked)
+	End Sub
+
+	<Fact>
+	Public Sub J4_TableListsTheCurrentPolynomial()
+		Dim f = StartForm1()
+		f.optCRC16.Checked = True
+		f.btnGenCRC32Table.PerformClick()
+		Dim lines = f.richtextboxCRCxxTable.Text.Split({vbCrLf, vbLf}, StringSplitOptions.RemoveEmptyEntries)
+		Assert.Contains("CRC16 table for Polynomial 1021h", lines(0))
+		Assert.Equal(33, lines.Length)
+		Assert.StartsWith(" /*00h:*/ 0x0000, 0x1021, 0x2042,", lines(1))
+		Assert.StartsWith(" /*F8h:*/ 0x6E17,", lines(32))
+	End Sub
+
+	<Fact>
+	Public Sub J5_AsciiInputGivesTheCheckValue()
+		Dim f = StartForm1()
+		f.optInputAscii.Checked = True
+		f.txtboxCRCxxDataStream.Text = "123456789"
+		f.btnCalc.PerformClick()
+		Assert.Equal("CBF43926", f.txtboxCRCxxResult.Text)
+	End Sub
+
+	<Fact>
+	Public Sub J6_HexPairsGiveTheCheckValueAndAnOddCountIsRefused()
+		Dim f = StartForm1()
+		f.optInputHex.Checked = True
+		f.txtboxCRCxxDataStream.Text = "313233343536373839"
+		f.btnCalc.PerformClick()
+		Assert.Equal("CBF43926", f.txtboxCRCxxResult.Text)
+		f.txtboxCRCxxResult.Text = ""
+		f.txtboxCRCxxDataStream.Text = "31323"
+		Dim boxes = AnswerDialogs(AddressOf f.btnCalc.PerformClick)
+		Assert.StartsWith("Warning: Odd number of characters found!", boxes)
+		Assert.Equal("", f.txtboxCRCxxResult.Text)
+	End Sub
+
+	<Fact>
+	Public Sub J10_EachTypedModeKeepsItsOwnTextAndFileEnablesTheOrderGroup()
+		Dim f = StartForm1()
+		f.optInputAscii.Checked = True
+		f.txtboxCRCxxDataStream.Text = "abc"
+		f.optInputHex.Checked = True
+		f.txtboxCRCxxDataStream.Text = "0A1B"
+		f.optInputFile.Checked = True
+		Assert.Equal("..COMPUTE Data in File...", f.txtboxCRCxxDataStream.Text)
+		Assert.True(f.GroupCRCOrderSequence.Enabled)
+		f.optInputAscii.Checked = True
+		Assert.Equal("abc", f.txtboxCRCxxDataStream.Text)
+		Assert.False(f.GroupCRCOrderSequence.Enabled)
+		f.optInputHex.Checked = True
+		Assert.Equal("0A1B", f.txtboxCRCxxDataStream.Text)
+	End Sub
+
+	<Fact>
+	Public Sub J11_ClearEmptiesTheOutputBox()
+		Dim f = StartForm1()
+		f.btnAbout.PerformClick()
+		Assert.Equal("", f.richtextboxCRCxxTable.Text)
+	End Sub
+
+	<Fact>
+	Public Sub J12_AboutBoxShowsVersionAndExpiry()
+		Dim f = StartForm1()
+		Dim boxes = AnswerDialogs(AddressOf f.Button1.PerformClick)
+		Assert.StartsWith("...About:", boxes)
+		Assert.Contains("Version V2.0.1", boxes)
+		Assert.Contains("expires end of December 2025", boxes)
+	End Sub
+
+	<Fact>
+	Public Sub J13_CopyPutsTheOutputBoxOnTheClipboard()
+		Dim f = StartForm1()
+		f.btnAbout.PerformClick()
+		f.btnCopyDisplay.PerformClick()     'an empty box must not throw
+		f.btnGenCRC32Table.PerformClick()
+		f.btnCopyDisplay.PerformClick()
+		Assert.Equal(f.richtextboxCRCxxTable.Text, Clipboard.GetText())
+	End Sub
+
+	<Fact>
+	Public Sub J14_FolderSavedOnCloseIsReadAtTheNextStart()
+		Dim folder = IO.Path.Combine(IO.Path.GetTempPath(), "crc-test-folder")
+		Directory.CreateDirectory(folder)
+		Dim f = StartForm1()
+		f.S19Folder = folder
+		f.Close()
+		Assert.Equal("S19Folder=" & folder & vbCrLf, File.ReadAllText(f.CRCxxDataFile))
+		Assert.Equal(folder, StartForm1().S19Folder)
+	End Sub
+
+End Class
