@@ -1,0 +1,73 @@
+''' <summary>
+''' J7 to J9: FILE input, Calculate, and the file picked in the program's own file dialog. The files
+''' hold the bytes of "123456789", whose CRC-32 is CBF43926.
+''' </summary>
+Public Class FileJobTests
+
+	Private Const Header = "S0080000435243D6D079"         'header "CRC" and GB2312 bytes D6 D0
+	Private Const EndRecord = "S9030000FC"
+
+	Private Function CalculateFile(ByVal f As Form1, ByVal path As String) As String
+		f.optInputFile.Checked = True
+		Return AnswerDialogs(AddressOf f.btnCalc.PerformClick, path)
+	End Function
+
+	<Fact>
+	Public Sub J7_S19InFileOrder()
+		Dim f = StartForm1()
+		f.optDataSeqInputFile.Checked = True
+		Dim boxes = CalculateFile(f, WriteDataFile(".s19", Header, "S10C000031323334353637383916", EndRecord))
+		Assert.Equal("", boxes)
+		Dim shown = f.richtextboxCRCxxTable.Text
+		Assert.Contains("S19 Header: CRC中", shown)
+		Assert.Contains("S19 Start: 0000", shown)
+		Assert.Contains("Length: 000008h", shown)
+		Assert.Contains("CRC32 Hash: CBF43926h", shown)
+		Assert.Equal(IO.Path.GetTempPath().TrimEnd("/"c), f.S19Folder)
+	End Sub
+
+	<Fact>
+	Public Sub J8_S19InMemoryOrderPlacesRecordsByAddress()
+		Dim f = StartForm1()
+		f.optDataSeqMemory.Checked = True
+		' "6789" at 0005 comes before "12345" at 0000 in the file.
+		Dim boxes = CalculateFile(f, WriteDataFile(".S19", Header, "S10700053637383915", "S10800003132333435F8", EndRecord))
+		Assert.Equal("", boxes)
+		Dim shown = f.richtextboxCRCxxTable.Text
+		Assert.Contains("Data start: 000000h", shown)
+		Assert.Contains("Data End: 000008h", shown)
+		Assert.Contains("CRC32 Hash: CBF43926h", shown)
+	End Sub
+
+	<Fact>
+	Public Sub J8_BadS19ChecksumStopsTheLoad()
+		Dim f = StartForm1()
+		f.optDataSeqMemory.Checked = True
+		Dim boxes = CalculateFile(f, WriteDataFile(".s19", Header, "S10700053637383916", "S10800003132333435F8", EndRecord))
+		Assert.Contains("Error: S1070005", boxes)
+		Assert.Contains("Incorrect Checksums found", boxes)
+		Assert.Contains("Warning: Error found in :", boxes)
+		Assert.DoesNotContain("Data start", f.richtextboxCRCxxTable.Text)
+	End Sub
+
+	<Fact>
+	Public Sub J9_IntelHexSkipsABadRecordAndLoadsTheRest()
+		Dim f = StartForm1()
+		Dim boxes = CalculateFile(f, WriteDataFile(".hex", ":050000003132333435FC", ":0200100041426C", ":040005003637383919", ":00000001FF"))
+		Assert.Contains("Error encountered in line address " & vbCrLf & ":0200100041426C", boxes)
+		Dim shown = f.richtextboxCRCxxTable.Text
+		Assert.Contains("*** Note: CRC Calculation for Intel Hex", shown)
+		Assert.Contains("Data start: 000000h", shown)
+		Assert.Contains("Data End: 000008h", shown)
+		Assert.Contains("CRC32 Hash: CBF43926h", shown)
+	End Sub
+
+	<Fact>
+	Public Sub OtherExtensionIsRefused()
+		Dim f = StartForm1()
+		Dim boxes = CalculateFile(f, WriteDataFile(".txt", "S10C000031323334353637383916"))
+		Assert.Contains("Incorrect file extension found !!", boxes)
+		Assert.DoesNotContain("S19 File", f.richtextboxCRCxxTable.Text)
+	End Sub
+
+End Class
