@@ -291,7 +291,8 @@ Public Class Form1
 		End If
 		' Get scripts, data file and file house keeping info
 		S19Folder = CurDir()      'Rev 1.0
-		CRCxxDataFile = CRCFileFolder & "\CRCxxCalculator.dat"
+		' Taken as a full path here, so the ChDir of a file load does not move it before the save.
+		CRCxxDataFile = System.IO.Path.GetFullPath(CRCFileFolder & "\CRCxxCalculator.dat")
 		If System.IO.File.Exists(CRCxxDataFile) = True Then
 			StrR = New StreamReader(CRCxxDataFile)
 			Do Until StrR.EndOfStream

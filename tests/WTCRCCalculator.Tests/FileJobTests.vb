@@ -1,6 +1,6 @@
 ''' <summary>
-''' J7 to J9: FILE input, Calculate, and the file picked in the program's own file dialog. The files
-''' hold the bytes of "123456789", whose CRC-32 is CBF43926.
+''' J7 to J9 and J14: FILE input, Calculate, and the file picked in the program's own file dialog.
+''' The files hold the bytes of "123456789", whose CRC-32 is CBF43926.
 ''' </summary>
 Public Class FileJobTests
 
@@ -23,7 +23,6 @@ Public Class FileJobTests
 		Assert.Contains("S19 Start: 0000", shown)
 		Assert.Contains("Length: 000008h", shown)
 		Assert.Contains("CRC32 Hash: CBF43926h", shown)
-		Assert.Equal(IO.Path.GetTempPath().TrimEnd("/"c), f.S19Folder)
 	End Sub
 
 	<Fact>
@@ -60,6 +59,20 @@ Public Class FileJobTests
 		Assert.Contains("Data start: 000000h", shown)
 		Assert.Contains("Data End: 000008h", shown)
 		Assert.Contains("CRC32 Hash: CBF43926h", shown)
+	End Sub
+
+	<Fact>
+	Public Sub J14_FolderOfTheLastFileIsSavedOnCloseAndReadAtTheNextStart()
+		Dim startFolder = Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N"))).FullName
+		ChDir(startFolder)
+		Dim f = StartForm1()
+		Dim path = WriteDataFile(".s19", Header, "S10C000031323334353637383916", EndRecord)
+		CalculateFile(f, path)
+		CalculateFile(f, path)     'its ChDir moves the current folder to the first file's folder
+		f.Close()
+		Assert.Equal("S19Folder=" & IO.Path.GetDirectoryName(path) & vbCrLf, File.ReadAllText(f.CRCxxDataFile))
+		ChDir(startFolder)      'the next start begins in the same folder
+		Assert.Equal(IO.Path.GetDirectoryName(path), StartForm1().S19Folder)
 	End Sub
 
 	<Fact>

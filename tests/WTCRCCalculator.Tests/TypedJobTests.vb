@@ -1,4 +1,4 @@
-''' <summary>The jobs a user does in the window without a file: J1 to J6 and J10 to J14.</summary>
+''' <summary>The jobs a user does in the window without a file: J1 to J6 and J10 to J13.</summary>
 Public Class TypedJobTests
 
 	<Fact>
@@ -109,17 +109,6 @@ Public Class TypedJobTests
 		f.btnGenCRC32Table.PerformClick()
 		f.btnCopyDisplay.PerformClick()
 		Assert.Equal(f.richtextboxCRCxxTable.Text, Clipboard.GetText())
-	End Sub
-
-	<Fact>
-	Public Sub J14_FolderSavedOnCloseIsReadAtTheNextStart()
-		Dim folder = IO.Path.Combine(IO.Path.GetTempPath(), "crc-test-folder")
-		Directory.CreateDirectory(folder)
-		Dim f = StartForm1()
-		f.S19Folder = folder
-		f.Close()
-		Assert.Equal("S19Folder=" & folder & vbCrLf, File.ReadAllText(f.CRCxxDataFile))
-		Assert.Equal(folder, StartForm1().S19Folder)
 	End Sub
 
 End Class
