@@ -28,8 +28,10 @@ Friend Module Form1Driver
 				If text IsNot Nothing Then
 					seen &= dialog.Text & ": " & CStr(text.GetValue(dialog)) & vbLf
 					dialog.Close()
-				Else
-					FindControls(Of ComboBox)(dialog).First(Function(c) c.Focused).Text = fileName
+				Else        'the file dialog, once its file name box has the focus
+					Dim nameBox = FindControls(Of ComboBox)(dialog).FirstOrDefault(Function(c) c.Focused)
+					If nameBox Is Nothing Then Continue For
+					nameBox.Text = fileName
 					FindControls(Of Button)(dialog).First(Function(b) b.Text = "Open").PerformClick()
 				End If
 			Next
