@@ -14,7 +14,7 @@ Public Class TypedJobTests
 		f.txtboxCRCxxResult.Text = "1234"
 		f.optCRC16.Checked = True
 		Assert.Equal("CRC-CCITT", f.btnSetCRCType0.Text)
-		Assert.Equal(f.lblDummyTextForCRC16.Text, f.groupCommonCRCOption.Text)
+		Assert.Equal("Common CRC-16 algorithms", f.groupCommonCRCOption.Text)
 		Assert.Equal("CRC16 Hash:", f.lblCRCResultType.Text)
 		Assert.Contains("CRC-16", f.btnGenCRC32Table.Text)
 		Assert.Equal({"1021", "FFFF", "0000", ""}, {f.txtboxCRCxxPoly.Text, f.txtboxInitValue.Text, f.txtboxFinalCRCxxXor.Text, f.txtboxCRCxxResult.Text})
