@@ -657,8 +657,9 @@ Public Class Form1
 	End Sub
 
 	Private Sub btnCopyDisplay_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCopyDisplay.Click
-		richtextboxCRCxxTable.SelectAll()
-		richtextboxCRCxxTable.Copy()
+		If richtextboxCRCxxTable.Text <> "" Then
+			Clipboard.SetText(richtextboxCRCxxTable.Text)
+		End If
 	End Sub
 
 	''' <summary>

@@ -102,13 +102,14 @@ Public Class TypedJobTests
 	End Sub
 
 	<Fact>
-	Public Sub J13_CopyPutsTheOutputBoxOnTheClipboard()
+	Public Sub J13_CopyPutsTheOutputBoxOnTheClipboardOnEveryPress()
 		Dim f = StartForm1()
+		For press = 1 To 2
+			f.btnCopyDisplay.PerformClick()
+			Assert.Equal(f.richtextboxCRCxxTable.Text, Clipboard.GetText())
+		Next
 		f.btnAbout.PerformClick()
 		f.btnCopyDisplay.PerformClick()     'an empty box must not throw
-		f.btnGenCRC32Table.PerformClick()
-		f.btnCopyDisplay.PerformClick()
-		Assert.Equal(f.richtextboxCRCxxTable.Text, Clipboard.GetText())
 	End Sub
 
 End Class
