@@ -14,7 +14,7 @@ Public Class FileJobTests
 
 	<Fact>
 	Public Sub J7_S19InFileOrder()
-		Dim f = StartForm1()
+		Dim f = BehindExpiryCheck(StartForm1())
 		f.optDataSeqInputFile.Checked = True
 		Dim boxes = CalculateFile(f, WriteDataFile(".s19", Header, "S10C000031323334353637383916", EndRecord))
 		Assert.Equal("", boxes)
@@ -27,7 +27,7 @@ Public Class FileJobTests
 
 	<Fact>
 	Public Sub J8_S19InMemoryOrderPlacesRecordsByAddress()
-		Dim f = StartForm1()
+		Dim f = BehindExpiryCheck(StartForm1())
 		f.optDataSeqMemory.Checked = True
 		' "6789" at 0005 comes before "12345" at 0000 in the file.
 		Dim boxes = CalculateFile(f, WriteDataFile(".S19", Header, "S10700053637383915", "S10800003132333435F8", EndRecord))
@@ -40,7 +40,7 @@ Public Class FileJobTests
 
 	<Fact>
 	Public Sub J8_BadS19ChecksumStopsTheLoad()
-		Dim f = StartForm1()
+		Dim f = BehindExpiryCheck(StartForm1())
 		f.optDataSeqMemory.Checked = True
 		Dim boxes = CalculateFile(f, WriteDataFile(".s19", Header, "S10700053637383916", "S10800003132333435F8", EndRecord))
 		Assert.Contains("Error: S1070005", boxes)
@@ -51,7 +51,7 @@ Public Class FileJobTests
 
 	<Fact>
 	Public Sub J9_IntelHexSkipsABadRecordAndLoadsTheRest()
-		Dim f = StartForm1()
+		Dim f = BehindExpiryCheck(StartForm1())
 		Dim boxes = CalculateFile(f, WriteDataFile(".hex", ":050000003132333435FC", ":0200100041426C", ":040005003637383919", ":00000001FF"))
 		Assert.Contains("Error encountered in line address " & vbCrLf & ":0200100041426C", boxes)
 		Dim shown = f.richtextboxCRCxxTable.Text
@@ -65,7 +65,7 @@ Public Class FileJobTests
 	Public Sub J14_FolderOfTheLastFileIsSavedOnCloseAndReadAtTheNextStart()
 		Dim startFolder = Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N"))).FullName
 		ChDir(startFolder)
-		Dim f = StartForm1()
+		Dim f = BehindExpiryCheck(StartForm1())
 		Dim path = WriteDataFile(".s19", Header, "S10C000031323334353637383916", EndRecord)
 		CalculateFile(f, path)
 		CalculateFile(f, path)     'its ChDir moves the current folder to the first file's folder
@@ -77,7 +77,7 @@ Public Class FileJobTests
 
 	<Fact>
 	Public Sub OtherExtensionIsRefused()
-		Dim f = StartForm1()
+		Dim f = BehindExpiryCheck(StartForm1())
 		Dim boxes = CalculateFile(f, WriteDataFile(".txt", "S10C000031323334353637383916"))
 		Assert.Contains("Incorrect file extension found !!", boxes)
 		Assert.DoesNotContain("S19 File", f.richtextboxCRCxxTable.Text)

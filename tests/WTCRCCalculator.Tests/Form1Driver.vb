@@ -14,6 +14,13 @@ Friend Module Form1Driver
 		Return f
 	End Function
 
+	''' <summary>Enables the two controls as Form1_vCheckExpiryDate's unexpired branch does.</summary>
+	Friend Function BehindExpiryCheck(ByVal f As Form1) As Form1
+		f.btnGenCRC32Table.Enabled = True
+		f.optInputFile.Enabled = True
+		Return f
+	End Function
+
 	''' <summary>
 	''' Runs action while a timer answers each dialog it opens: a message box is closed and its
 	''' caption and text are returned; the file dialog gets fileName typed and Open pressed.

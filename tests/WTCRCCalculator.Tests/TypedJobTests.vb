@@ -6,6 +6,7 @@ Public Class TypedJobTests
 		Dim f = StartForm1()
 		Assert.Contains("Thank you for using", f.richtextboxCRCxxTable.Text)
 		Assert.Contains("This Program has expired", f.richtextboxCRCxxTable.Text)
+		Assert.False(f.btnGenCRC32Table.Enabled Or f.optInputFile.Enabled)      'the copy expired in 202512
 	End Sub
 
 	<Fact>
@@ -35,7 +36,7 @@ Public Class TypedJobTests
 
 	<Fact>
 	Public Sub J4_TableListsTheCurrentPolynomial()
-		Dim f = StartForm1()
+		Dim f = BehindExpiryCheck(StartForm1())
 		f.optCRC16.Checked = True
 		f.btnGenCRC32Table.PerformClick()
 		Dim lines = f.richtextboxCRCxxTable.Text.Split({vbCrLf, vbLf}, StringSplitOptions.RemoveEmptyEntries)
@@ -70,7 +71,7 @@ Public Class TypedJobTests
 
 	<Fact>
 	Public Sub J10_EachTypedModeKeepsItsOwnTextAndFileEnablesTheOrderGroup()
-		Dim f = StartForm1()
+		Dim f = BehindExpiryCheck(StartForm1())
 		f.optInputAscii.Checked = True
 		f.txtboxCRCxxDataStream.Text = "abc"
 		f.optInputHex.Checked = True
