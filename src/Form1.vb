@@ -86,14 +86,14 @@ Public Class Form1
 			DisplayStr("... Loading the S19 file data in progress")
 			Application.DoEvents()
 		End If
-		' Trim and UCase are written back to the box and also apply to ASCII input, so typed "ab"
-		' is hashed as "AB" (bytes 41h, 42h).
-		txtboxCRCxxDataStream.Text = UCase(Trim(txtboxCRCxxDataStream.Text))
+		' Trim is written back to the box; UCase only for hex and file input, so typed ASCII "ab" is
+		' hashed as "ab" (bytes 61h, 62h).
+		txtboxCRCxxDataStream.Text = If(optInputAscii.Checked, Trim(txtboxCRCxxDataStream.Text), UCase(Trim(txtboxCRCxxDataStream.Text)))
 		StrIn = txtboxCRCxxDataStream.Text
 		StrLen = Len(StrIn)
 		If optInputHex.Checked Then      'input data format is hex digit pairs
 			' Length is checked before any conversion so every Mid(K, 2) below gets a full pair. A
-			' pair that is not hex still makes Convert.ToInt32 throw FormatException.
+			' pair that is not two hex digits is refused before Convert.ToInt32 could throw.
 			If (StrLen And 1) = 1 Then 'Odd number of characters found!  Error !
 				StrTemp2 = "Odd number of characters found!" & vbCrLf & vbCrLf _
 					& "Hexadecimal number needs to be in 2 characters" & vbCrLf & vbCrLf & vbCrLf
@@ -106,6 +106,10 @@ Public Class Form1
 			' BufAddrHi=2.
 			For K = 1 To StrLen Step 2     'load data byte string
 				StrTemp2 = Mid(StrIn, K, 2)
+				If Not StrTemp2 Like "[0-9A-F][0-9A-F]" Then
+					MsgBox("Invalid hexadecimal digit pair """ & StrTemp2 & """ found!" & vbCrLf & vbCrLf & "Operation aborted!", MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "Warning")
+					Return
+				End If
 				HexValue = Convert.ToInt32(StrTemp2, 16)
 				Digit = Digit + 1
 				DataBuf(Digit) = HexValue
@@ -158,7 +162,7 @@ Public Class Form1
 			DisplayStr("... Loading the S19 file data in progress")
 			Application.DoEvents()
 		End If
-		txtboxCRCxxDataStream.Text = UCase(Trim(txtboxCRCxxDataStream.Text))
+		txtboxCRCxxDataStream.Text = If(optInputAscii.Checked, Trim(txtboxCRCxxDataStream.Text), UCase(Trim(txtboxCRCxxDataStream.Text)))
 		StrIn = txtboxCRCxxDataStream.Text
 		StrLen = Len(StrIn)
 		If optInputHex.Checked Then      'input data format is hex digit pairs
@@ -172,6 +176,10 @@ Public Class Form1
 			Digit = 0
 			For K = 1 To StrLen Step 2     'load data byte string
 				StrTemp2 = Mid(StrIn, K, 2)
+				If Not StrTemp2 Like "[0-9A-F][0-9A-F]" Then
+					MsgBox("Invalid hexadecimal digit pair """ & StrTemp2 & """ found!" & vbCrLf & vbCrLf & "Operation aborted!", MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "Warning")
+					Return
+				End If
 				HexValue = Convert.ToInt32(StrTemp2, 16)
 				Digit = Digit + 1
 				DataBuf(Digit) = HexValue
@@ -218,7 +226,7 @@ Public Class Form1
 			DisplayStr("... Loading the S19 file data in progress")
 			Application.DoEvents()
 		End If
-		txtboxCRCxxDataStream.Text = UCase(Trim(txtboxCRCxxDataStream.Text))
+		txtboxCRCxxDataStream.Text = If(optInputAscii.Checked, Trim(txtboxCRCxxDataStream.Text), UCase(Trim(txtboxCRCxxDataStream.Text)))
 		StrIn = txtboxCRCxxDataStream.Text
 		StrLen = Len(StrIn)
 		If optInputHex.Checked Then      'input data format is hex digit pairs
@@ -232,6 +240,10 @@ Public Class Form1
 			Digit = 0
 			For K = 1 To StrLen Step 2     'load data byte string
 				StrTemp2 = Mid(StrIn, K, 2)
+				If Not StrTemp2 Like "[0-9A-F][0-9A-F]" Then
+					MsgBox("Invalid hexadecimal digit pair """ & StrTemp2 & """ found!" & vbCrLf & vbCrLf & "Operation aborted!", MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "Warning")
+					Return
+				End If
 				HexValue = Convert.ToInt32(StrTemp2, 16)
 				Digit = Digit + 1
 				DataBuf(Digit) = HexValue

@@ -53,12 +53,16 @@ Public Class TypedJobTests
 		f.txtboxCRCxxDataStream.Text = "123456789"
 		f.btnCalc.PerformClick()
 		Assert.Equal("CBF43926", f.txtboxCRCxxResult.Text)
+		f.txtboxCRCxxDataStream.Text = "abc"      'hashed as typed, not upper-cased
+		f.btnCalc.PerformClick()
+		Assert.Equal({"352441C2", "abc"}, {f.txtboxCRCxxResult.Text, f.txtboxCRCxxDataStream.Text})
 	End Sub
 
 	<Fact>
 	Public Sub J6_HexPairsGiveTheCheckValueAndAnOddCountIsRefused()
 		Dim f = StartForm1()
-		f.optInputHex.Checked = True
+		f.optInputHex.Checked = True      'the box holds the mode's placeholder, which is not hex
+		Assert.StartsWith("Warning: Invalid hexadecimal digit pair "".."" found!", AnswerDialogs(AddressOf f.btnCalc.PerformClick))
 		f.txtboxCRCxxDataStream.Text = "313233343536373839"
 		f.btnCalc.PerformClick()
 		Assert.Equal("CBF43926", f.txtboxCRCxxResult.Text)
