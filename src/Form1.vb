@@ -129,11 +129,12 @@ Public Class Form1
 		ElseIf optInputFile.Checked Then    'Rev 1.27
 			richtextboxCRCxxTable.Clear()   'Rev 1.22
 			Form1_vLoadAscHexFile()
+			If BufAddrHi < BufAddrLo Then Return       'no data loaded
 		End If
-		' The checksum covers DataBuf(BufAddrLo..BufAddrHi). If the file dialog is cancelled or
-		' the extension is rejected, the loader returns without touching these two, so the range
-		' left by the previous run is used. Empty typed input gives BufAddrHi 0, below BufAddrLo
-		' 1.
+		' The checksum covers DataBuf(BufAddrLo..BufAddrHi). If the file dialog is cancelled, the
+		' extension is rejected or the load stops or finds no data, the loader leaves the empty
+		' range it set and no checksum is shown. Empty typed input gives BufAddrHi 0, below
+		' BufAddrLo 1, and is still hashed.
 		ChkSum = CRC8_vCalcChksums(DataBuf, BufAddrLo, BufAddrHi)
 		' X2 pads the result to the full two-digit width of CRC-8, as X4 and X8 do for CRC-16 and
 		' CRC-32.
@@ -198,6 +199,7 @@ Public Class Form1
 		ElseIf optInputFile.Checked Then    'Rev 1.27
 			richtextboxCRCxxTable.Clear()   'Rev 1.22
 			Form1_vLoadAscHexFile()
+			If BufAddrHi < BufAddrLo Then Return       'no data loaded
 		End If
 
 		ChkSum = CRC16_vCalcChksums(DataBuf, BufAddrLo, BufAddrHi)
@@ -262,6 +264,7 @@ Public Class Form1
 		ElseIf optInputFile.Checked Then    'Rev 1.27
 			richtextboxCRCxxTable.Clear()   'Rev 1.22
 			Form1_vLoadAscHexFile()
+			If BufAddrHi < BufAddrLo Then Return       'no data loaded
 		End If
 
 		ChkSum = CRC32_vCalcChksums(DataBuf, BufAddrLo, BufAddrHi)
@@ -925,6 +928,10 @@ Public Class Form1
 		RecLen = 0
 		RecType = 0
 		Value = 0
+		' An empty range and result until a loader sets the range of the data it loaded.
+		BufAddrLo = 1
+		BufAddrHi = 0
+		txtboxCRCxxResult.Text = ""
 
 		'Open s19 data file
 		'

@@ -1,9 +1,9 @@
 Module Module_IntelHex
     ''' <summary>
     ''' Element 0 holds the record length, then come the data bytes, then the record checksum byte
-    ''' at RecLen + 1.
+    ''' at RecLen + 1, up to 256 for the largest length FFh.
     ''' </summary>
-    Private IHex_iHexStrData(100) As Integer
+    Private IHex_iHexStrData(256) As Integer
     Private IHex_iHexStrAddr As Int32
     Private IHex_iHexStrBaseAddr As Int32
     Private IHex_iHexExtendCtrlCode As Int32
@@ -112,10 +112,10 @@ Module Module_IntelHex
                 End If
             ElseIf ADDERR = False Then           'let's analyse the rest of codes.
                 ' A record that fails the length or checksum test is reported and skipped, and
-                ' loading goes on.
+                ' loading goes on. Only data records (type 00) are copied to the buffer.
                 If Not IHC_vExtractHexStr(HexFileLine) Then
                     MsgBox("Error encountered in line address " & vbCrLf & HexFileLine)
-                Else
+                ElseIf Mid(HexFileLine, 8, 2) = "00" Then
                     IHC_vFillBufferApp(IHex_iHexStrBaseAddr, IHex_iHexStrAddr)
                 End If
             End If
@@ -124,14 +124,14 @@ Module Module_IntelHex
         FileClose()
 
         'Check the hex data range
-        If IHex_iDataAddrEnd > IHex_iDataAddrStart Then
+        If IHex_iDataAddrEnd >= IHex_iDataAddrStart Then
             tmps = "Data start: " & IHex_iDataAddrStart.ToString("X6") & "h"
             Form1.DisplayStr(tmps)
-            ' The end is the last address written, so data at 0000h to 00FFh gives a start of 0
-            ' and an end of FFh.
+            ' The end is the last address written, so data at 0000h to 00FFh gives a start of 0,
+            ' an end of FFh and a length of 100h.
             tmps = "Data End: " & IHex_iDataAddrEnd.ToString("X6") & "h"
             Form1.DisplayStr(tmps)
-            j = IHex_iDataAddrEnd - IHex_iDataAddrStart
+            j = IHex_iDataAddrEnd - IHex_iDataAddrStart + 1
             tmps = "Length: " & j.ToString("X6") & "h (" & Str(j) & ") bytes"
             Form1.DisplayStr(tmps)
             Form1.BufAddrLo = IHex_iDataAddrStart
@@ -192,7 +192,7 @@ Module Module_IntelHex
 
     ''' <summary>
     ''' Copies the parsed bytes from base plus record address onward and widens the start and end
-    ''' range. Addresses between records are not written.
+    ''' range. Addresses between records are not written, nor those past the buffer.
     ''' </summary>
     Private Sub IHC_vFillBufferApp(ByVal iBaseAddr As Int32, ByVal iHexStrAddr As Int32)
         Dim i As Integer
@@ -203,6 +203,7 @@ Module Module_IntelHex
         RecLen = IHex_iHexStrData(0)
         For i = 1 To RecLen
             addr = addrabs + i - 1
+            If addr > UBound(Form1.DataBuf) Then Exit For
             Form1.DataBuf(addr) = IHex_iHexStrData(i)
             If IHex_iROMSizeScan < addr Then
                 IHex_iROMSizeScan = addr

@@ -10,9 +10,9 @@ Module Module_S19
 
     ''' <summary>
     ''' Scratch bytes for the record being checked. It is filled again by every call to either
-    ''' extract function.
+    ''' extract function. It holds the most data bytes a count byte (up to FFh) allows.
     ''' </summary>
-    Private S19_iS19StrData(100) As Integer
+    Private S19_iS19StrData(255) As Integer
 
     ''' <summary>
     ''' Loads an S-record file into Form1.DataBuf, placing each byte at its record address. It then
@@ -148,7 +148,7 @@ Module Module_S19
             End Select
 
             ' Any failed record stops the whole load. Records before it stay in DataBuf, and
-            ' BufAddrLo and BufAddrHi keep their previous values.
+            ' BufAddrLo and BufAddrHi keep the empty range Form1 set before the load.
             If Not sDataStr = "" Then
                 FileClose()
                 sHeaderStr = "Error found in :" & vbNewLine & vbNewLine & sLine & vbNewLine & vbNewLine & "Opertion Aborted!"
@@ -160,15 +160,15 @@ Module Module_S19
 
         FileClose()
 
-        ' The range is reported and handed to Form1 only when End exceeds Start. An image with no
-        ' stored data leaves Start at Integer.MaxValue and reports nothing.
-        If S19_iDataAddrEnd > S19_iDataAddrStart Then
+        ' The range is reported and handed to Form1 only when End is at or above Start. An image
+        ' with no stored data leaves Start at Integer.MaxValue and reports nothing.
+        If S19_iDataAddrEnd >= S19_iDataAddrStart Then
             sHeaderStr = "Data start: " & S19_iDataAddrStart.ToString("X6") & "h"
             Form1.DisplayStr(sHeaderStr)
             sHeaderStr = "Data End: " & S19_iDataAddrEnd.ToString("X6") & "h"
             Form1.DisplayStr(sHeaderStr)
-            ' Length is End minus Start. Example: Start 1000h and End 1FFFh give FFFh.
-            iLen = S19_iDataAddrEnd - S19_iDataAddrStart
+            ' Length counts Start to End inclusive. Example: Start 1000h and End 1FFFh give 1000h.
+            iLen = S19_iDataAddrEnd - S19_iDataAddrStart + 1
             sHeaderStr = "Length: " & iLen.ToString("X6") & "h (" & Str(iLen) & ") bytes"
             Form1.DisplayStr(sHeaderStr)
 
@@ -260,7 +260,8 @@ Module Module_S19
 
                     If iAddr < S19_iDataAddrStart Then
                         S19_iDataAddrStart = iAddr
-                    ElseIf iAddr > S19_iDataAddrEnd Then
+                    End If
+                    If iAddr > S19_iDataAddrEnd Then
                         S19_iDataAddrEnd = iAddr
                     End If
 
@@ -416,17 +417,19 @@ Module Module_S19
 
         FileClose()
 
-        iCnt = Form1.DataBuf(S19_iDataAddrEnd - 2)
-        iCnt = Form1.DataBuf(S19_iDataAddrEnd)
+        If S19_iDataAddrEnd >= 2 And S19_iDataAddrEnd <= UBound(Form1.DataBuf) Then
+            iCnt = Form1.DataBuf(S19_iDataAddrEnd - 2)
+            iCnt = Form1.DataBuf(S19_iDataAddrEnd)
+        End If
         ' After the loop End points one past the last byte written. Stepping back makes BufAddrHi
         ' the index of the last byte. Example: 256 bytes written leave End at 256, which becomes
         ' FFh.
         S19_iDataAddrEnd -= 1
 
-        If S19_iDataAddrEnd > S19_iDataAddrStart Then
+        If S19_iDataAddrEnd >= S19_iDataAddrStart Then
             sHeaderStr = "CRC Calculation follows the data order sequence in S19 Input file."
             Form1.DisplayStr(sHeaderStr)
-            iLen = S19_iDataAddrEnd - S19_iDataAddrStart
+            iLen = S19_iDataAddrEnd - S19_iDataAddrStart + 1
             sHeaderStr = "Length: " & iLen.ToString("X6") & "h (" & Str(iLen) & ") bytes"
             Form1.DisplayStr(sHeaderStr)
 
@@ -500,9 +503,9 @@ Module Module_S19
 
         If Not S19Data = "" And Not S19Type = "S0" Then
             For iCnt = 1 To iDataLen
-                If (iAddr) <= UBound(Form1.DataBuf) Then
-                    ' The write index, not the record address, decides where the byte goes. Gaps
-                    ' and address order in the file do not affect the layout.
+                If S19_iDataAddrEnd <= UBound(Form1.DataBuf) Then
+                    ' The write index, not the record address, decides where the byte goes and
+                    ' whether it fits. Gaps and address order in the file do not affect the layout.
                     Form1.DataBuf(S19_iDataAddrEnd) = S19_iS19StrData(iCnt)
                     S19_iDataAddrEnd += 1
                 Else

@@ -16,13 +16,16 @@ Public Class FileJobTests
 	Public Sub J7_S19InFileOrder()
 		Dim f = BehindExpiryCheck(StartForm1())
 		f.optDataSeqInputFile.Checked = True
-		Dim boxes = CalculateFile(f, WriteDataFile(".s19", Header, "S10C000031323334353637383916", EndRecord))
+		' "6789" follows "12345" in the file at an address far beyond the buffer, which file order ignores.
+		Dim boxes = CalculateFile(f, WriteDataFile(".s19", Header, "S10800003132333435F8", "S3092000000036373839F8", EndRecord))
 		Assert.Equal("", boxes)
 		Dim shown = f.richtextboxCRCxxTable.Text
 		Assert.Contains("S19 Header: CRC中", shown)
 		Assert.Contains("S19 Start: 0000", shown)
-		Assert.Contains("Length: 000008h", shown)
+		Assert.Contains("Length: 000009h", shown)
 		Assert.Contains("CRC32 Hash: CBF43926h", shown)
+		Assert.Equal("", CalculateFile(f, WriteDataFile(".s19", Header, EndRecord)))     'no data records
+		Assert.DoesNotContain("Hash", f.richtextboxCRCxxTable.Text)
 	End Sub
 
 	<Fact>
@@ -47,18 +50,23 @@ Public Class FileJobTests
 		Assert.Contains("Incorrect Checksums found", boxes)
 		Assert.Contains("Warning: Error found in :", boxes)
 		Assert.DoesNotContain("Data start", f.richtextboxCRCxxTable.Text)
+		Assert.DoesNotContain("Hash", f.richtextboxCRCxxTable.Text)
 	End Sub
 
 	<Fact>
 	Public Sub J9_IntelHexSkipsABadRecordAndLoadsTheRest()
 		Dim f = BehindExpiryCheck(StartForm1())
-		Dim boxes = CalculateFile(f, WriteDataFile(".hex", ":050000003132333435FC", ":0200100041426C", ":040005003637383919", ":00000001FF"))
+		' The start linear address record (type 05) carries no data.
+		Dim boxes = CalculateFile(f, WriteDataFile(".hex", ":050000003132333435FC", ":0200100041426C", ":040005003637383919", ":0400000500000000F7", ":00000001FF"))
 		Assert.Contains("Error encountered in line address " & vbCrLf & ":0200100041426C", boxes)
 		Dim shown = f.richtextboxCRCxxTable.Text
 		Assert.Contains("*** Note: CRC Calculation for Intel Hex", shown)
 		Assert.Contains("Data start: 000000h", shown)
 		Assert.Contains("Data End: 000008h", shown)
 		Assert.Contains("CRC32 Hash: CBF43926h", shown)
+		' A 100-byte record from FFFFC0h: the bytes past the buffer's last address 1000000h are dropped.
+		Assert.Equal("", CalculateFile(f, WriteDataFile(".hex", ":0200000400FFFB", ":64FFC000" & New String("0"c, 200) & "DD", ":00000001FF")))
+		Assert.Contains("Data End: 1000000h", f.richtextboxCRCxxTable.Text)
 	End Sub
 
 	<Fact>
@@ -81,6 +89,7 @@ Public Class FileJobTests
 		Dim boxes = CalculateFile(f, WriteDataFile(".txt", "S10C000031323334353637383916"))
 		Assert.Contains("Incorrect file extension found !!", boxes)
 		Assert.DoesNotContain("S19 File", f.richtextboxCRCxxTable.Text)
+		Assert.DoesNotContain("Hash", f.richtextboxCRCxxTable.Text)
 	End Sub
 
 End Class
