@@ -74,54 +74,59 @@ Module Module_IntelHex
 
         IHex_iHexStrBaseAddr = 0
         ADDERR = False
-        Do Until EOF(1)
-            HexFileLine = LineInput(1)
-            ' Lines are matched as exact text, so only these spellings are recognized. Any other
-            ' record, including lower-case or other segment values, goes through the general path.
-            If HexFileLine = ":00000001FF" Then
-                Exit Do
-            ElseIf HexFileLine = ":0400000300000000F9" Then
-                IHex_iHexStrBaseAddr = 0
-                ADDERR = False
-            ElseIf HexFileLine = ":020000020000FC" Then
-                IHex_iHexStrBaseAddr = 0
-                ADDERR = False
-            ElseIf HexFileLine = ":020000021000EC" Then '64K addr
-                IHex_iHexStrBaseAddr = &H10000
-                ADDERR = False
-            ElseIf HexFileLine = ":020000022000DC" Then '128K addr byte
-                IHex_iHexStrBaseAddr = &H20000
-                ADDERR = False
-            ElseIf HexFileLine = ":020000023000CC" Then '192K addr byte
-                IHex_iHexStrBaseAddr = &H30000
-                ADDERR = False
-            ElseIf Mid(HexFileLine, 1, 9) = ":02000004" Then
-                tmps = Mid(HexFileLine, 10, 4)
-                SegAddr = CType(Val("&H" & tmps), Long) << 16
-                tmpu32 = (Convert.ToUInt32(tmps, 16)) << 16
-                FileReadLen = UBound(Form1.DataBuf)
-                ' A base beyond the upper bound of Form1.DataBuf sets ADDERR. The data records
-                ' that follow are then dropped until another base record clears it.
-                If (tmpu32 > FileReadLen) Then
-                    ADDERR = True
-                    tmps = "> line '" & HexFileLine & "' is set to linear address 0x" & tmpu32.ToString("X8") & vbCrLf
-                    TmpStr = TmpStr & tmps
-                Else
+        Try
+            Do Until EOF(1)
+                HexFileLine = LineInput(1)
+                ' Lines are matched as exact text, so only these spellings are recognized. Any other
+                ' record, including lower-case or other segment values, goes through the general path.
+                If HexFileLine = ":00000001FF" Then
+                    Exit Do
+                ElseIf HexFileLine = ":0400000300000000F9" Then
+                    IHex_iHexStrBaseAddr = 0
                     ADDERR = False
-                    IHex_iHexStrBaseAddr = SegAddr
+                ElseIf HexFileLine = ":020000020000FC" Then
+                    IHex_iHexStrBaseAddr = 0
+                    ADDERR = False
+                ElseIf HexFileLine = ":020000021000EC" Then '64K addr
+                    IHex_iHexStrBaseAddr = &H10000
+                    ADDERR = False
+                ElseIf HexFileLine = ":020000022000DC" Then '128K addr byte
+                    IHex_iHexStrBaseAddr = &H20000
+                    ADDERR = False
+                ElseIf HexFileLine = ":020000023000CC" Then '192K addr byte
+                    IHex_iHexStrBaseAddr = &H30000
+                    ADDERR = False
+                ElseIf Mid(HexFileLine, 1, 9) = ":02000004" Then
+                    tmps = Mid(HexFileLine, 10, 4)
+                    SegAddr = CType(Val("&H" & tmps), Long) << 16
+                    tmpu32 = (Convert.ToUInt32(tmps, 16)) << 16
+                    FileReadLen = UBound(Form1.DataBuf)
+                    ' A base beyond the upper bound of Form1.DataBuf sets ADDERR. The data records
+                    ' that follow are then dropped until another base record clears it.
+                    If (tmpu32 > FileReadLen) Then
+                        ADDERR = True
+                        tmps = "> line '" & HexFileLine & "' is set to linear address 0x" & tmpu32.ToString("X8") & vbCrLf
+                        TmpStr = TmpStr & tmps
+                    Else
+                        ADDERR = False
+                        IHex_iHexStrBaseAddr = SegAddr
+                    End If
+                ElseIf ADDERR = False Then           'let's analyse the rest of codes.
+                    ' A record that fails the length or checksum test is reported and skipped, and
+                    ' loading goes on. Only data records (type 00) are copied to the buffer.
+                    If Not IHC_vExtractHexStr(HexFileLine) Then
+                        MsgBox("Error encountered in line address " & vbCrLf & HexFileLine)
+                    ElseIf Mid(HexFileLine, 8, 2) = "00" Then
+                        IHC_vFillBufferApp(IHex_iHexStrBaseAddr, IHex_iHexStrAddr)
+                    End If
                 End If
-            ElseIf ADDERR = False Then           'let's analyse the rest of codes.
-                ' A record that fails the length or checksum test is reported and skipped, and
-                ' loading goes on. Only data records (type 00) are copied to the buffer.
-                If Not IHC_vExtractHexStr(HexFileLine) Then
-                    MsgBox("Error encountered in line address " & vbCrLf & HexFileLine)
-                ElseIf Mid(HexFileLine, 8, 2) = "00" Then
-                    IHC_vFillBufferApp(IHex_iHexStrBaseAddr, IHex_iHexStrAddr)
-                End If
-            End If
-        Loop
-        ' FileClose with no argument closes every file opened with FileOpen.
-        FileClose()
+            Loop
+        Finally
+            ' Also reached when a malformed line makes the parsing throw, so the next load can
+            ' open file number 1 again.
+            ' FileClose with no argument closes every file opened with FileOpen.
+            FileClose()
+        End Try
 
         'Check the hex data range
         If IHex_iDataAddrEnd >= IHex_iDataAddrStart Then

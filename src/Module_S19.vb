@@ -68,97 +68,102 @@ Module Module_S19
         ' File positions for FileOpen are 1-based, so position 1 is the first byte of the file.
         Seek(1, 1)
 
-        Do While Not EOF(1)
+        Try
+            Do While Not EOF(1)
 
-            sLine = LineInput(1)
+                sLine = LineInput(1)
 
-            ' Process the info from the left of the string
-            sCurrentRecordType = Mid(sLine, 1, 2)
-            sCurrentByteCnt = Mid(sLine, 3, 2)
-            ' The checksum is always the last two characters of the line. LineInput drops the line
-            ' terminator, so trailing whitespace would shift this field.
-            sCurrentChecksum = Right(sLine, 2)
+                ' Process the info from the left of the string
+                sCurrentRecordType = Mid(sLine, 1, 2)
+                sCurrentByteCnt = Mid(sLine, 3, 2)
+                ' The checksum is always the last two characters of the line. LineInput drops the line
+                ' terminator, so trailing whitespace would shift this field.
+                sCurrentChecksum = Right(sLine, 2)
 
-            Select Case sCurrentRecordType
-                Case "S0" ' Original s19 format
-                    sCurrentAddr = Mid(sLine, 5, 4)
-                    ' Data starts after the type (2), count (2) and 4 address characters, at
-                    ' column 9. The length drops those 8 characters plus the 2 checksum
-                    ' characters. S2 and S3 shift both values by the extra address characters.
-                    sCurrentData = Mid(sLine, 9, Len(sLine) - 10)
-                    sDataStr = S19_sExtractS19DataStr(sCurrentRecordType, sCurrentByteCnt, sCurrentAddr, sCurrentData, sCurrentChecksum)
-                    If sDataStr = "" Then
-                        sHeaderStr = ""
+                Select Case sCurrentRecordType
+                    Case "S0" ' Original s19 format
+                        sCurrentAddr = Mid(sLine, 5, 4)
+                        ' Data starts after the type (2), count (2) and 4 address characters, at
+                        ' column 9. The length drops those 8 characters plus the 2 checksum
+                        ' characters. S2 and S3 shift both values by the extra address characters.
+                        sCurrentData = Mid(sLine, 9, Len(sLine) - 10)
+                        sDataStr = S19_sExtractS19DataStr(sCurrentRecordType, sCurrentByteCnt, sCurrentAddr, sCurrentData, sCurrentChecksum)
+                        If sDataStr = "" Then
+                            sHeaderStr = ""
 
-                        For iPtr = 1 To Len(sCurrentData) Step 2
-                            sHeaderText = "&H" & Mid(sCurrentData, iPtr, 2)
-                            sHeaderStr = sHeaderStr & Chr(Val(sHeaderText))
-                        Next
-                        Form1.DisplayStr("S19 Header: " & sHeaderStr)
-                    End If
-                Case "S1" ' 16-bit address
-                    sCurrentAddr = Mid(sLine, 5, 4)
-                    sCurrentData = Mid(sLine, 9, Len(sLine) - 10)
-                    sDataStr = S19_sExtractS19DataStr(sCurrentRecordType, sCurrentByteCnt, sCurrentAddr, sCurrentData, sCurrentChecksum)
-                Case "S2" ' 24-bit address
-                    sCurrentAddr = Mid(sLine, 5, 6)
-                    sCurrentData = Mid(sLine, 11, Len(sLine) - 12)
-                    sDataStr = S19_sExtractS19DataStr(sCurrentRecordType, sCurrentByteCnt, sCurrentAddr, sCurrentData, sCurrentChecksum)
-                Case "S3"  ' 32-bit address
-                    sCurrentAddr = Mid(sLine, 5, 8)
-                    sCurrentData = Mid(sLine, 13, Len(sLine) - 14)
-                    sDataStr = S19_sExtractS19DataStr(sCurrentRecordType, sCurrentByteCnt, sCurrentAddr, sCurrentData, sCurrentChecksum)
-                ' S4 is skipped entirely. S5 is split but not checked. Both leave sDataStr at "",
-                ' because any earlier non-empty result has already ended the load.
-                Case "S4" ' reserver
+                            For iPtr = 1 To Len(sCurrentData) Step 2
+                                sHeaderText = "&H" & Mid(sCurrentData, iPtr, 2)
+                                sHeaderStr = sHeaderStr & Chr(Val(sHeaderText))
+                            Next
+                            Form1.DisplayStr("S19 Header: " & sHeaderStr)
+                        End If
+                    Case "S1" ' 16-bit address
+                        sCurrentAddr = Mid(sLine, 5, 4)
+                        sCurrentData = Mid(sLine, 9, Len(sLine) - 10)
+                        sDataStr = S19_sExtractS19DataStr(sCurrentRecordType, sCurrentByteCnt, sCurrentAddr, sCurrentData, sCurrentChecksum)
+                    Case "S2" ' 24-bit address
+                        sCurrentAddr = Mid(sLine, 5, 6)
+                        sCurrentData = Mid(sLine, 11, Len(sLine) - 12)
+                        sDataStr = S19_sExtractS19DataStr(sCurrentRecordType, sCurrentByteCnt, sCurrentAddr, sCurrentData, sCurrentChecksum)
+                    Case "S3"  ' 32-bit address
+                        sCurrentAddr = Mid(sLine, 5, 8)
+                        sCurrentData = Mid(sLine, 13, Len(sLine) - 14)
+                        sDataStr = S19_sExtractS19DataStr(sCurrentRecordType, sCurrentByteCnt, sCurrentAddr, sCurrentData, sCurrentChecksum)
+                    ' S4 is skipped entirely. S5 is split but not checked. Both leave sDataStr at "",
+                    ' because any earlier non-empty result has already ended the load.
+                    Case "S4" ' reserver
 
-                Case "S5"
-                    sCurrentAddr = Mid(sLine, 5, 4)
-                    sCurrentData = ""
+                    Case "S5"
+                        sCurrentAddr = Mid(sLine, 5, 4)
+                        sCurrentData = ""
 
-                Case "S6"
-                    sCurrentAddr = Mid(sLine, 5, 6)
-                    sCurrentData = ""
-                    sDataStr = S19_sExtractS19DataStr(sCurrentRecordType, sCurrentByteCnt, sCurrentAddr, sCurrentData, sCurrentChecksum)
+                    Case "S6"
+                        sCurrentAddr = Mid(sLine, 5, 6)
+                        sCurrentData = ""
+                        sDataStr = S19_sExtractS19DataStr(sCurrentRecordType, sCurrentByteCnt, sCurrentAddr, sCurrentData, sCurrentChecksum)
 
-                Case "S7"
-                    sCurrentAddr = Mid(sLine, 5, 8)
-                    sCurrentData = ""
-                    sDataStr = S19_sExtractS19DataStr(sCurrentRecordType, sCurrentByteCnt, sCurrentAddr, sCurrentData, sCurrentChecksum)
-                    If sDataStr = "" Then
-                        Form1.DisplayStr("S19 Start: " & sCurrentAddr)
-                    End If
+                    Case "S7"
+                        sCurrentAddr = Mid(sLine, 5, 8)
+                        sCurrentData = ""
+                        sDataStr = S19_sExtractS19DataStr(sCurrentRecordType, sCurrentByteCnt, sCurrentAddr, sCurrentData, sCurrentChecksum)
+                        If sDataStr = "" Then
+                            Form1.DisplayStr("S19 Start: " & sCurrentAddr)
+                        End If
 
-                Case "S8"
-                    sCurrentAddr = Mid(sLine, 5, 6)
-                    sCurrentData = ""
-                    sDataStr = S19_sExtractS19DataStr(sCurrentRecordType, sCurrentByteCnt, sCurrentAddr, sCurrentData, sCurrentChecksum)
-                    If sDataStr = "" Then
-                        Form1.DisplayStr("S19 Start: " & sCurrentAddr)
-                    End If
+                    Case "S8"
+                        sCurrentAddr = Mid(sLine, 5, 6)
+                        sCurrentData = ""
+                        sDataStr = S19_sExtractS19DataStr(sCurrentRecordType, sCurrentByteCnt, sCurrentAddr, sCurrentData, sCurrentChecksum)
+                        If sDataStr = "" Then
+                            Form1.DisplayStr("S19 Start: " & sCurrentAddr)
+                        End If
 
-                Case "S9"
-                    sCurrentAddr = Mid(sLine, 5, 4)
-                    sCurrentData = ""
-                    sDataStr = S19_sExtractS19DataStr(sCurrentRecordType, sCurrentByteCnt, sCurrentAddr, sCurrentData, sCurrentChecksum)
-                    If sDataStr = "" Then
-                        Form1.DisplayStr("S19 Start: " & sCurrentAddr)
-                    End If
+                    Case "S9"
+                        sCurrentAddr = Mid(sLine, 5, 4)
+                        sCurrentData = ""
+                        sDataStr = S19_sExtractS19DataStr(sCurrentRecordType, sCurrentByteCnt, sCurrentAddr, sCurrentData, sCurrentChecksum)
+                        If sDataStr = "" Then
+                            Form1.DisplayStr("S19 Start: " & sCurrentAddr)
+                        End If
 
-            End Select
+                End Select
 
-            ' Any failed record stops the whole load. Records before it stay in DataBuf, and
-            ' BufAddrLo and BufAddrHi keep the empty range Form1 set before the load.
-            If Not sDataStr = "" Then
-                FileClose()
-                sHeaderStr = "Error found in :" & vbNewLine & vbNewLine & sLine & vbNewLine & vbNewLine & "Opertion Aborted!"
-                MsgBox(sHeaderStr, MsgBoxStyle.Critical, "Warning")
-                Exit Sub
-            End If
+                ' Any failed record stops the whole load. Records before it stay in DataBuf, and
+                ' BufAddrLo and BufAddrHi keep the empty range Form1 set before the load.
+                If Not sDataStr = "" Then
+                    FileClose()
+                    sHeaderStr = "Error found in :" & vbNewLine & vbNewLine & sLine & vbNewLine & vbNewLine & "Opertion Aborted!"
+                    MsgBox(sHeaderStr, MsgBoxStyle.Critical, "Warning")
+                    Exit Sub
+                End If
 
-        Loop
+            Loop
 
-        FileClose()
+        Finally
+            ' Also reached when a malformed line makes the parsing throw, so the next load can
+            ' open file number 1 again.
+            FileClose()
+        End Try
 
         ' The range is reported and handed to Form1 only when End is at or above Start. An image
         ' with no stored data leaves Start at Integer.MaxValue and reports nothing.
@@ -330,92 +335,97 @@ Module Module_S19
         FileOpen(1, FN_Read, OpenMode.Binary, OpenAccess.Read)
         Seek(1, 1)
 
-        Do While Not EOF(1)
+        Try
+            Do While Not EOF(1)
 
-            sLine = LineInput(1)
+                sLine = LineInput(1)
 
-            ' Process the info from the left of the string
-            sCurrentRecordType = Mid(sLine, 1, 2)
-            sCurrentByteCnt = Mid(sLine, 3, 2)
-            sCurrentChecksum = Right(sLine, 2)
+                ' Process the info from the left of the string
+                sCurrentRecordType = Mid(sLine, 1, 2)
+                sCurrentByteCnt = Mid(sLine, 3, 2)
+                sCurrentChecksum = Right(sLine, 2)
 
-            Select Case sCurrentRecordType
-                Case "S0" ' Original s19 format
-                    sCurrentAddr = Mid(sLine, 5, 4)
-                    sCurrentData = Mid(sLine, 9, Len(sLine) - 10)
-                    sDataStr = S19_sExtractS19DataStr(sCurrentRecordType, sCurrentByteCnt, sCurrentAddr, sCurrentData, sCurrentChecksum)
-                    If sDataStr = "" Then
-                        sHeaderStr = ""
+                Select Case sCurrentRecordType
+                    Case "S0" ' Original s19 format
+                        sCurrentAddr = Mid(sLine, 5, 4)
+                        sCurrentData = Mid(sLine, 9, Len(sLine) - 10)
+                        sDataStr = S19_sExtractS19DataStr(sCurrentRecordType, sCurrentByteCnt, sCurrentAddr, sCurrentData, sCurrentChecksum)
+                        If sDataStr = "" Then
+                            sHeaderStr = ""
 
-                        For iPtr = 1 To Len(sCurrentData) Step 2
-                            sHeaderText = "&H" & Mid(sCurrentData, iPtr, 2)
-                            sHeaderStr = sHeaderStr & Chr(Val(sHeaderText))
-                        Next
-                        sHeaderStr = Form1.ConvertAsciiToUnicodeGB2312(sHeaderStr)
-                        Form1.DisplayStr("S19 Header: " & sHeaderStr)
-                    End If
-                Case "S1" ' 16-bit address
-                    sCurrentAddr = Mid(sLine, 5, 4)
-                    sCurrentData = Mid(sLine, 9, Len(sLine) - 10)
-                    ' Only data records (S1–S3) use the file-order store. S0 and the S7–S9 records
-                    ' carry no stored data, so sharing the address-based check with them writes
-                    ' nothing to DataBuf.
-                    sDataStr = S19_sExtractS19DataStrPerFile(sCurrentRecordType, sCurrentByteCnt, sCurrentAddr, sCurrentData, sCurrentChecksum)
-                Case "S2" ' 24-bit address
-                    sCurrentAddr = Mid(sLine, 5, 6)
-                    sCurrentData = Mid(sLine, 11, Len(sLine) - 12)
-                    sDataStr = S19_sExtractS19DataStrPerFile(sCurrentRecordType, sCurrentByteCnt, sCurrentAddr, sCurrentData, sCurrentChecksum)
-                Case "S3"  ' 32-bit address
-                    sCurrentAddr = Mid(sLine, 5, 8)
-                    sCurrentData = Mid(sLine, 13, Len(sLine) - 14)
-                    sDataStr = S19_sExtractS19DataStrPerFile(sCurrentRecordType, sCurrentByteCnt, sCurrentAddr, sCurrentData, sCurrentChecksum)
-                Case "S4" ' reserver
+                            For iPtr = 1 To Len(sCurrentData) Step 2
+                                sHeaderText = "&H" & Mid(sCurrentData, iPtr, 2)
+                                sHeaderStr = sHeaderStr & Chr(Val(sHeaderText))
+                            Next
+                            sHeaderStr = Form1.ConvertAsciiToUnicodeGB2312(sHeaderStr)
+                            Form1.DisplayStr("S19 Header: " & sHeaderStr)
+                        End If
+                    Case "S1" ' 16-bit address
+                        sCurrentAddr = Mid(sLine, 5, 4)
+                        sCurrentData = Mid(sLine, 9, Len(sLine) - 10)
+                        ' Only data records (S1–S3) use the file-order store. S0 and the S7–S9 records
+                        ' carry no stored data, so sharing the address-based check with them writes
+                        ' nothing to DataBuf.
+                        sDataStr = S19_sExtractS19DataStrPerFile(sCurrentRecordType, sCurrentByteCnt, sCurrentAddr, sCurrentData, sCurrentChecksum)
+                    Case "S2" ' 24-bit address
+                        sCurrentAddr = Mid(sLine, 5, 6)
+                        sCurrentData = Mid(sLine, 11, Len(sLine) - 12)
+                        sDataStr = S19_sExtractS19DataStrPerFile(sCurrentRecordType, sCurrentByteCnt, sCurrentAddr, sCurrentData, sCurrentChecksum)
+                    Case "S3"  ' 32-bit address
+                        sCurrentAddr = Mid(sLine, 5, 8)
+                        sCurrentData = Mid(sLine, 13, Len(sLine) - 14)
+                        sDataStr = S19_sExtractS19DataStrPerFile(sCurrentRecordType, sCurrentByteCnt, sCurrentAddr, sCurrentData, sCurrentChecksum)
+                    Case "S4" ' reserver
 
-                Case "S5"
-                    sCurrentAddr = Mid(sLine, 5, 4)
-                    sCurrentData = ""
+                    Case "S5"
+                        sCurrentAddr = Mid(sLine, 5, 4)
+                        sCurrentData = ""
 
-                Case "S6"
-                    sCurrentAddr = Mid(sLine, 5, 6)
-                    sCurrentData = ""
-                    sDataStr = S19_sExtractS19DataStr(sCurrentRecordType, sCurrentByteCnt, sCurrentAddr, sCurrentData, sCurrentChecksum)
+                    Case "S6"
+                        sCurrentAddr = Mid(sLine, 5, 6)
+                        sCurrentData = ""
+                        sDataStr = S19_sExtractS19DataStr(sCurrentRecordType, sCurrentByteCnt, sCurrentAddr, sCurrentData, sCurrentChecksum)
 
-                Case "S7"
-                    sCurrentAddr = Mid(sLine, 5, 8)
-                    sCurrentData = ""
-                    sDataStr = S19_sExtractS19DataStr(sCurrentRecordType, sCurrentByteCnt, sCurrentAddr, sCurrentData, sCurrentChecksum)
-                    If sDataStr = "" Then
-                        Form1.DisplayStr("S19 Start: " & sCurrentAddr)
-                    End If
+                    Case "S7"
+                        sCurrentAddr = Mid(sLine, 5, 8)
+                        sCurrentData = ""
+                        sDataStr = S19_sExtractS19DataStr(sCurrentRecordType, sCurrentByteCnt, sCurrentAddr, sCurrentData, sCurrentChecksum)
+                        If sDataStr = "" Then
+                            Form1.DisplayStr("S19 Start: " & sCurrentAddr)
+                        End If
 
-                Case "S8"
-                    sCurrentAddr = Mid(sLine, 5, 6)
-                    sCurrentData = ""
-                    sDataStr = S19_sExtractS19DataStr(sCurrentRecordType, sCurrentByteCnt, sCurrentAddr, sCurrentData, sCurrentChecksum)
-                    If sDataStr = "" Then
-                        Form1.DisplayStr("S19 Start: " & sCurrentAddr)
-                    End If
+                    Case "S8"
+                        sCurrentAddr = Mid(sLine, 5, 6)
+                        sCurrentData = ""
+                        sDataStr = S19_sExtractS19DataStr(sCurrentRecordType, sCurrentByteCnt, sCurrentAddr, sCurrentData, sCurrentChecksum)
+                        If sDataStr = "" Then
+                            Form1.DisplayStr("S19 Start: " & sCurrentAddr)
+                        End If
 
-                Case "S9"
-                    sCurrentAddr = Mid(sLine, 5, 4)
-                    sCurrentData = ""
-                    sDataStr = S19_sExtractS19DataStr(sCurrentRecordType, sCurrentByteCnt, sCurrentAddr, sCurrentData, sCurrentChecksum)
-                    If sDataStr = "" Then
-                        Form1.DisplayStr("S19 Start: " & sCurrentAddr)
-                    End If
+                    Case "S9"
+                        sCurrentAddr = Mid(sLine, 5, 4)
+                        sCurrentData = ""
+                        sDataStr = S19_sExtractS19DataStr(sCurrentRecordType, sCurrentByteCnt, sCurrentAddr, sCurrentData, sCurrentChecksum)
+                        If sDataStr = "" Then
+                            Form1.DisplayStr("S19 Start: " & sCurrentAddr)
+                        End If
 
-            End Select
+                End Select
 
-            If Not sDataStr = "" Then
-                FileClose()
-                sHeaderStr = "Error found in :" & vbNewLine & vbNewLine & sLine & vbNewLine & vbNewLine & "Opertion Aborted!"
-                MsgBox(sHeaderStr, MsgBoxStyle.Critical, "Warning")
-                Exit Sub
-            End If
+                If Not sDataStr = "" Then
+                    FileClose()
+                    sHeaderStr = "Error found in :" & vbNewLine & vbNewLine & sLine & vbNewLine & vbNewLine & "Opertion Aborted!"
+                    MsgBox(sHeaderStr, MsgBoxStyle.Critical, "Warning")
+                    Exit Sub
+                End If
 
-        Loop
+            Loop
 
-        FileClose()
+        Finally
+            ' Also reached when a malformed line makes the parsing throw, so the next load can
+            ' open file number 1 again.
+            FileClose()
+        End Try
 
         If S19_iDataAddrEnd >= 2 And S19_iDataAddrEnd <= UBound(Form1.DataBuf) Then
             iCnt = Form1.DataBuf(S19_iDataAddrEnd - 2)
