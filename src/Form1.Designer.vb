@@ -60,10 +60,10 @@ Partial Class Form1
 		Me.btnSetCRCType7 = New System.Windows.Forms.Button()
 		Me.Panel4 = New System.Windows.Forms.Panel()
 		Me.lblCRCHashCN = New System.Windows.Forms.Label()
-		Me.btnAbout = New System.Windows.Forms.Button()
+		Me.btnClearDisplay = New System.Windows.Forms.Button()
 		Me.btnCopyDisplay = New System.Windows.Forms.Button()
 		Me.OpenFileDialog1 = New System.Windows.Forms.OpenFileDialog()
-		Me.Button1 = New System.Windows.Forms.Button()
+		Me.btnAbout = New System.Windows.Forms.Button()
 		Me.Label11 = New System.Windows.Forms.Label()
 		Me.groupCRCSelection = New System.Windows.Forms.GroupBox()
 		Me.optCRC32 = New System.Windows.Forms.RadioButton()
@@ -357,13 +357,13 @@ Partial Class Form1
 		resources.ApplyResources(Me.lblCRCHashCN, "lblCRCHashCN")
 		Me.lblCRCHashCN.Name = "lblCRCHashCN"
 		'
-		'btnAbout
+		'btnClearDisplay
 		'
-		Me.btnAbout.BackColor = System.Drawing.Color.SteelBlue
-		resources.ApplyResources(Me.btnAbout, "btnAbout")
-		Me.btnAbout.ForeColor = System.Drawing.SystemColors.ControlLightLight
-		Me.btnAbout.Name = "btnAbout"
-		Me.btnAbout.UseVisualStyleBackColor = False
+		Me.btnClearDisplay.BackColor = System.Drawing.Color.SteelBlue
+		resources.ApplyResources(Me.btnClearDisplay, "btnClearDisplay")
+		Me.btnClearDisplay.ForeColor = System.Drawing.SystemColors.ControlLightLight
+		Me.btnClearDisplay.Name = "btnClearDisplay"
+		Me.btnClearDisplay.UseVisualStyleBackColor = False
 		'
 		'btnCopyDisplay
 		'
@@ -377,13 +377,13 @@ Partial Class Form1
 		'
 		Me.OpenFileDialog1.FileName = "OpenFileDialog1"
 		'
-		'Button1
+		'btnAbout
 		'
-		Me.Button1.BackColor = System.Drawing.Color.DarkBlue
-		resources.ApplyResources(Me.Button1, "Button1")
-		Me.Button1.ForeColor = System.Drawing.SystemColors.ControlLightLight
-		Me.Button1.Name = "Button1"
-		Me.Button1.UseVisualStyleBackColor = False
+		Me.btnAbout.BackColor = System.Drawing.Color.DarkBlue
+		resources.ApplyResources(Me.btnAbout, "btnAbout")
+		Me.btnAbout.ForeColor = System.Drawing.SystemColors.ControlLightLight
+		Me.btnAbout.Name = "btnAbout"
+		Me.btnAbout.UseVisualStyleBackColor = False
 		'
 		'Label11
 		'
@@ -397,7 +397,7 @@ Partial Class Form1
 		Me.groupCRCSelection.Controls.Add(Me.optCRC32)
 		Me.groupCRCSelection.Controls.Add(Me.optCRC16)
 		Me.groupCRCSelection.Controls.Add(Me.optCRC8)
-		Me.groupCRCSelection.Controls.Add(Me.Button1)
+		Me.groupCRCSelection.Controls.Add(Me.btnAbout)
 		resources.ApplyResources(Me.groupCRCSelection, "groupCRCSelection")
 		Me.groupCRCSelection.Name = "groupCRCSelection"
 		Me.groupCRCSelection.TabStop = False
@@ -472,7 +472,7 @@ Partial Class Form1
 		Me.Controls.Add(Me.groupCRCSelection)
 		Me.Controls.Add(Me.Label11)
 		Me.Controls.Add(Me.btnCopyDisplay)
-		Me.Controls.Add(Me.btnAbout)
+		Me.Controls.Add(Me.btnClearDisplay)
 		Me.Controls.Add(Me.Panel4)
 		Me.Controls.Add(Me.Panel3)
 		Me.Controls.Add(Me.Panel2)
@@ -529,11 +529,11 @@ Partial Class Form1
     Friend WithEvents btnSetCRCType7 As System.Windows.Forms.Button
     Friend WithEvents btnSetCRCType4 As System.Windows.Forms.Button
 	Friend WithEvents optInputFile As System.Windows.Forms.RadioButton
-	Friend WithEvents btnAbout As System.Windows.Forms.Button
+	Friend WithEvents btnClearDisplay As System.Windows.Forms.Button
 	Friend WithEvents btnCopyDisplay As System.Windows.Forms.Button
 	Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
 	Friend WithEvents groupCommonCRCOption As System.Windows.Forms.GroupBox
-	Friend WithEvents Button1 As System.Windows.Forms.Button
+	Friend WithEvents btnAbout As System.Windows.Forms.Button
 	Friend WithEvents Label11 As System.Windows.Forms.Label
 	Friend WithEvents groupCRCSelection As System.Windows.Forms.GroupBox
 	Friend WithEvents optCRC32 As System.Windows.Forms.RadioButton

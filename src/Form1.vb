@@ -664,10 +664,7 @@ Public Class Form1
 		End If
 	End Sub
 
-	''' <summary>
-	''' Wired to btnAbout: that button clears the output box, while Button1 shows the about text.
-	''' </summary>
-	Private Sub btnClearDisplay_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAbout.Click
+	Private Sub btnClearDisplay_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClearDisplay.Click
 		richtextboxCRCxxTable.Clear()
 	End Sub
 
@@ -721,7 +718,7 @@ Public Class Form1
 
 	End Sub
 
-	Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+	Private Sub btnAbout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAbout.Click
 		Dim StrTemp As String
 
 		StrTemp = " Checksums Calculator for CRC-8, CRC16 & CRC-32" & vbCrLf & vbCrLf

@@ -93,14 +93,14 @@ Public Class TypedJobTests
 	<Fact>
 	Public Sub J11_ClearEmptiesTheOutputBox()
 		Dim f = StartForm1()
-		f.btnAbout.PerformClick()
+		f.btnClearDisplay.PerformClick()
 		Assert.Equal("", f.richtextboxCRCxxTable.Text)
 	End Sub
 
 	<Fact>
 	Public Sub J12_AboutBoxShowsVersionAndExpiry()
 		Dim f = StartForm1()
-		Dim boxes = AnswerDialogs(AddressOf f.Button1.PerformClick)
+		Dim boxes = AnswerDialogs(AddressOf f.btnAbout.PerformClick)
 		Assert.StartsWith("...About:", boxes)
 		Assert.Contains("Version V2.0.1", boxes)
 		Assert.Contains("expires end of December 2025", boxes)
@@ -113,7 +113,7 @@ Public Class TypedJobTests
 			f.btnCopyDisplay.PerformClick()
 			Assert.Equal(f.richtextboxCRCxxTable.Text, Clipboard.GetText())
 		Next
-		f.btnAbout.PerformClick()
+		f.btnClearDisplay.PerformClick()
 		f.btnCopyDisplay.PerformClick()     'an empty box must not throw
 	End Sub
 
