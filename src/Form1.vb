@@ -1,6 +1,5 @@
 Option Explicit On
 
-Imports Microsoft.VisualBasic
 Imports System.IO
 
 ''' <summary>

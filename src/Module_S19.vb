@@ -1,5 +1,3 @@
-Imports System.Runtime.InteropServices
-
 Module Module_S19
     Private S19_iS19StrAddr As Integer
     Private S19_iS19StrBaseAddr As Integer
