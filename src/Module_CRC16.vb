@@ -115,7 +115,7 @@ Module Module_CRC16
                 tmps = tmps And &HFFI
                 tmpscrc = (iInit << 8) And &HFFFFUI
                 crc = CType(abCRC16Tab(tmps), Int32)
-                iInit = CType((tmpscrc Xor crc), Int32)
+                iInit = tmpscrc Xor crc
                 iInit = iInit And &HFFFFUI
             End If
         Next i

@@ -115,7 +115,7 @@ Module Module_CRC32
                 tmpABN = crcb >> 24 Xor idx
                 tmpABN = tmpABN And &HFFUI
                 tmpScrc = crcb << 8
-                crcAB = abCRC32Tab(CType(tmpABN, Int32))
+                crcAB = abCRC32Tab(tmpABN)
                 crcb = tmpScrc Xor crcAB
             Else
                 tmpsABN = &HFFFF

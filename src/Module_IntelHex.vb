@@ -70,7 +70,7 @@ Module Module_IntelHex
         ' Uses file number 1 in binary mode with record length 1. Seeking to 1 goes to the first
         ' byte, since file positions count from 1.
         FileOpen(1, FN_Read, OpenMode.Binary, OpenAccess.Read, OpenShare.Default, 1)
-        Seek(1, CType(1, Int64))
+        Seek(1, 1)
 
         IHex_iHexStrBaseAddr = 0
         ADDERR = False
