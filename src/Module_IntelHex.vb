@@ -35,7 +35,6 @@ Module Module_IntelHex
         Dim RecLen As Integer
         Dim RecCtrlData As Byte
         Dim RecChkSum, chksum As Integer
-        Dim N As Byte
         Dim FileReadLen As Integer
         '---
 

@@ -22,12 +22,10 @@ Module Module_S19
         Dim iByteCnt, iErr, iLen As Integer
         Dim iAddr, iChkSum, iNibbleCnt, iNibbleCngr As Integer
         Dim iCurrentBufOffset As Integer
-        Dim shCRCAOH As Byte = 0
         Dim sDataStr, sLine As String
         Dim iPtr, iLenSpace As Integer
         Dim sHeaderStr As String
         Dim sHeaderText As String
-        Dim sCurrentLineStr As String
         Dim sCurrentRecordType As String
         Dim sCurrentByteCnt As String
         Dim sCurrentAddr As String
@@ -193,7 +191,6 @@ Module Module_S19
         Dim iAddrTmp As Integer
         Dim sCurrHeader As String
         Dim sHeadLine As String
-        Dim sErrMsg As String
 
         sCurrHeader = S19Type & S19Cnt & S19Addr & vbNewLine & vbNewLine
 
@@ -290,12 +287,10 @@ Module Module_S19
         Dim iByteCnt, iErr, iLen, iCnt As Integer
         Dim iAddr, iChkSum, iNibbleCnt, iNibbleCngr As Integer
         Dim iCurrentBufOffset As Integer
-        Dim shCRCAOH As Byte = 0
         Dim sDataStr, sLine As String
         Dim iPtr, iLenSpace As Integer
         Dim sHeaderStr As String
         Dim sHeaderText As String
-        Dim sCurrentLineStr As String
         Dim sCurrentRecordType As String
         Dim sCurrentByteCnt As String
         Dim sCurrentAddr As String
@@ -459,7 +454,6 @@ Module Module_S19
         Dim iAddrTmp As Integer
         Dim sCurrHeader As String
         Dim sHeadLine As String
-        Dim sErrMsg As String
 
         sCurrHeader = S19Type & S19Cnt & S19Addr & vbNewLine & vbNewLine
 
